@@ -9,14 +9,14 @@ Public Class DomainTests
     End Function
 
     <Theory>
-    <InlineData(7, 0, "", "", "", "ALL", "C71A", "710003,710002,710001")>
-    <InlineData(8, 7, "", "", "", "ALL", "C71A", "710005,710003")>
-    <InlineData(7, 0, "", "", "710002", "ALL", "C71A", "710002")>
-    <InlineData(7, 0, "I71A", "", "", "ALL", "C71A", "710001")>
-    <InlineData(7, 0, "", "S", "", "ALL", "C71A", "710003,710001")>
-    <InlineData(7, 0, "", "P", "", "ALL", "C71A", "710002")>
-    <InlineData(7, 0, "", "", "", "O71B", "C71A", "710002")>
-    <InlineData(7, 0, "", "", "", "ALL", "C71B", "710004")>
+    <InlineData(7, 0, "", "", "", "ALL", "C71A", "071003,071002,071001")>
+    <InlineData(8, 7, "", "", "", "ALL", "C71A", "071005,071003")>
+    <InlineData(7, 0, "", "", "071002", "ALL", "C71A", "071002")>
+    <InlineData(7, 0, "I71A", "", "", "ALL", "C71A", "071001")>
+    <InlineData(7, 0, "", "S", "", "ALL", "C71A", "071003,071001")>
+    <InlineData(7, 0, "", "P", "", "ALL", "C71A", "071002")>
+    <InlineData(7, 0, "", "", "", "O71B", "C71A", "071002")>
+    <InlineData(7, 0, "", "", "", "ALL", "C71B", "071004")>
     Public Sub EachFilterOfTheRequisitionStatusNarrowsTheRows(ByVal iFromBack As Integer, ByVal iToBack As Integer, ByVal strItem As String, ByVal strType As String, ByVal strDocNo As String, ByVal strOutlet As String, ByVal strClinic As String, ByVal strExpected As String)
         Dim dt As DataTable = New IndentBLL().GetRequisitionStatus(Date.Today.AddDays(-iFromBack), Date.Today.AddDays(-iToBack), strItem, strType, strDocNo, strOutlet, strClinic)
         Assert.Equal(strExpected, DocNos(dt))
@@ -26,13 +26,13 @@ Public Class DomainTests
     Public Sub RequisitionRowsSpellOutDatesApprovalsAndIssueStatus()
         Dim dt As DataTable = New IndentBLL().GetRequisitionStatus(Date.Today.AddDays(-7), Date.Today, "", "", "", "ALL", "C71A")
         Dim rows = dt.Rows.Cast(Of DataRow).ToDictionary(Function(r) r("docno").ToString())
-        Dim r1 As DataRow = rows("710001")
+        Dim r1 As DataRow = rows("071001")
         Assert.Equal(Format(Date.Today.AddDays(-1), "dd/MM/yyyy"), r1("docdate"))
         Assert.Equal({"Clinic 71A", "Ward Store 71", "Clinic 71B", "Store", "Gauze 71", "Approved", "Approved", "Issued"},
                      {r1("FromClinic"), r1("outlet"), r1("ToClinic"), r1("STPH"), r1("item"), r1("deptapproval"), r1("genapproval"), r1("issuestatus")})
         Assert.Equal(Format(Date.Today, "dd/MM/yyyy"), r1("srd_genapprdate"))
-        Assert.Equal({"Pharmacy", "Approved", "Pending", "Partly Issued"}, {rows("710002")("STPH"), rows("710002")("deptapproval"), rows("710002")("genapproval"), rows("710002")("issuestatus")})
-        Assert.Equal({"Rejected", "Not Issued", ""}, {rows("710003")("deptapproval"), rows("710003")("issuestatus"), rows("710003")("srd_genapprdate").ToString()})
+        Assert.Equal({"Pharmacy", "Approved", "Pending", "Partly Issued"}, {rows("071002")("STPH"), rows("071002")("deptapproval"), rows("071002")("genapproval"), rows("071002")("issuestatus")})
+        Assert.Equal({"Rejected", "Not Issued", ""}, {rows("071003")("deptapproval"), rows("071003")("issuestatus"), rows("071003")("srd_genapprdate").ToString()})
     End Sub
 
     <Fact>

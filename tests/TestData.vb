@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Rows the tests insert: for a two-digit prefix p, clinics CpA and CpB, outlets OpA and OpB of
 ''' clinic A and OpC of clinic B, user UpA (outlets A and C, ALLOW_MULTICLINIC in clinic A) and
-''' UpB (outlet B), items IpA and IpB, and requisitions p0001 to p0005 dated 1, 3, 7, 2 and 8 days
-''' back; p0004 belongs to clinic B.
+''' UpB (outlet B), items IpA and IpB, and requisitions 0p001 to 0p005 dated 1, 3, 7, 2 and 8 days
+''' back; 0p004 belongs to clinic B.
 ''' </summary>
 Public Module TestData
 
@@ -23,16 +23,16 @@ Public Module TestData
     End Sub
 
     Private Sub Requisition(ByVal p As String, ByVal n As Integer, ByVal iDaysBack As Integer, ByVal strClinic As String, ByVal strOutlet As String, ByVal strType As String, ByVal strItem As String, ByVal reqQty As Decimal, ByVal supQty As Decimal, ByVal strDept As Object, ByVal strGen As Object)
-        Insert("requisition", "rq_docno, rq_date, mh_code, ou_code, rq_to_mhcode, rq_type", p & "000" & n, Date.Today.AddDays(-iDaysBack),
+        Insert("requisition", "rq_docno, rq_date, mh_code, ou_code, rq_to_mhcode, rq_type", "0" & p & "00" & n, Date.Today.AddDays(-iDaysBack),
                "C" & p & strClinic, "O" & p & strOutlet, "C" & p & If(strClinic = "A", "B", "A"), strType)
         Exec("INSERT INTO requisition_line (rq_id, it_code, reqqty, supqty, dept_approval, dept_apprdate, gen_approval, gen_apprdate, remarks)" &
              " SELECT rq_id, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 'urgent' FROM requisition WHERE rq_docno = @p0",
-             p & "000" & n, "I" & p & strItem, reqQty, supQty, strDept, If(strDept Is DBNull.Value, DBNull.Value, Date.Today), strGen, If(strGen Is DBNull.Value, DBNull.Value, Date.Today))
+             "0" & p & "00" & n, "I" & p & strItem, reqQty, supQty, strDept, If(strDept Is DBNull.Value, DBNull.Value, Date.Today), strGen, If(strGen Is DBNull.Value, DBNull.Value, Date.Today))
     End Sub
 
     Public Sub Seed(ByVal p As String)
-        Exec("DELETE FROM requisition_line WHERE rq_id IN (SELECT rq_id FROM requisition WHERE rq_docno LIKE @p0)", p & "%")
-        Exec("DELETE FROM requisition WHERE rq_docno LIKE @p0", p & "%")
+        Exec("DELETE FROM requisition_line WHERE rq_id IN (SELECT rq_id FROM requisition WHERE rq_docno LIKE @p0)", "0" & p & "%")
+        Exec("DELETE FROM requisition WHERE rq_docno LIKE @p0", "0" & p & "%")
         Exec("DELETE FROM user_menu WHERE mh_code LIKE @p0", "C" & p & "%")
         Exec("DELETE FROM outlet_user WHERE ou_code LIKE @p0", "O" & p & "%")
         Exec("DELETE FROM outlet WHERE ou_code LIKE @p0", "O" & p & "%")
