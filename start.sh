@@ -1,11 +1,17 @@
 #!/bin/bash
-# Builds the page, starts MariaDB with the schema loaded into the database that src/web.config
-# names, then fastcgi-mono-server4 (port FCGI_PORT) behind nginx (port PORT) serving src/.
+# Builds the page, copies jQuery, jQuery UI and its cupertino theme (npm) into src/jqueryui/,
+# starts MariaDB with the schema loaded into the database that src/web.config names, then
+# fastcgi-mono-server4 (port FCGI_PORT) behind nginx (port PORT) serving src/.
 set -e
 cd "$(dirname "$0")"
 PORT=${PORT:-8080}
 FCGI_PORT=${FCGI_PORT:-9000}
 dotnet build src/App.vbproj
+npm install --no-audit --no-fund
+mkdir -p src/jqueryui/js src/jqueryui/css/cupertino
+cp node_modules/jquery/dist/jquery.min.js node_modules/jquery-ui/dist/jquery-ui.min.js src/jqueryui/js/
+cp node_modules/jquery-ui-themes/themes/cupertino/jquery-ui.min.css src/jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css
+cp -r node_modules/jquery-ui-themes/themes/cupertino/images src/jqueryui/css/cupertino/
 mysqladmin ping >/dev/null 2>&1 || service mariadb start
 mysql -e "CREATE DATABASE IF NOT EXISTS inventory;
   CREATE USER IF NOT EXISTS 'inventory'@'localhost' IDENTIFIED BY 'inventory';

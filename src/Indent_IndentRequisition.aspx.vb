@@ -25,6 +25,7 @@ Partial Class Indent_IndentRequisition
             Dim scriptMgr As ScriptManager = ScriptManager.GetCurrent(Page)
             scriptMgr.RegisterPostBackControl(Me.btnWord)
             scriptMgr.RegisterPostBackControl(Me.hidden_button)
+            scriptMgr.RegisterPostBackControl(Me.imgbtn_excel)
             objGenFun.CheckSession()
             If Not IsPostBack Then
                 objGenFun.RunScript(Me, "DateShow();", False)
