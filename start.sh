@@ -24,7 +24,7 @@ sed -e "s/@PORT@/$PORT/" -e "s/@FCGI_PORT@/$FCGI_PORT/" -e "s|@ROOT@|$PWD/src|" 
 nginx -s stop -c /tmp/requisition-nginx.conf 2>/dev/null && sleep 1 || true
 nginx -c /tmp/requisition-nginx.conf
 for i in $(seq 60); do
-  curl -s -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
+  curl -sf -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
   sleep 1
 done
 echo "Serving: open http://127.0.0.1:$PORT/Indent/IndentRequisition.aspx (sign-in stand-in at /Login.aspx)"
