@@ -6,7 +6,7 @@
 ''' </summary>
 Public Module TestData
 
-    Public Sub Exec(ByVal strSql As String, ByVal ParamArray values() As Object)
+    Private Sub Exec(ByVal strSql As String, ByVal ParamArray values() As Object)
         Using con As New MySqlConnection(Configuration.ConfigurationManager.ConnectionStrings("InventoryDB").ConnectionString)
             Using cmd As New MySqlCommand(strSql, con)
                 For i As Integer = 0 To values.Length - 1
@@ -23,11 +23,12 @@ Public Module TestData
     End Sub
 
     Private Sub Requisition(ByVal p As String, ByVal n As Integer, ByVal iDaysBack As Integer, ByVal strClinic As String, ByVal strOutlet As String, ByVal strType As String, ByVal strItem As String, ByVal reqQty As Decimal, ByVal supQty As Decimal, ByVal strDept As Object, ByVal strGen As Object)
-        Insert("requisition", "rq_docno, rq_date, mh_code, ou_code, rq_to_mhcode, rq_type", "0" & p & "00" & n, Date.Today.AddDays(-iDaysBack),
+        Dim strDocNo As String = "0" & p & "00" & n
+        Insert("requisition", "rq_docno, rq_date, mh_code, ou_code, rq_to_mhcode, rq_type", strDocNo, Date.Today.AddDays(-iDaysBack),
                "C" & p & strClinic, "O" & p & strOutlet, "C" & p & If(strClinic = "A", "B", "A"), strType)
         Exec("INSERT INTO requisition_line (rq_id, it_code, reqqty, supqty, dept_approval, dept_apprdate, gen_approval, gen_apprdate, remarks)" &
              " SELECT rq_id, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 'urgent' FROM requisition WHERE rq_docno = @p0",
-             "0" & p & "00" & n, "I" & p & strItem, reqQty, supQty, strDept, If(strDept Is DBNull.Value, DBNull.Value, Date.Today), strGen, If(strGen Is DBNull.Value, DBNull.Value, Date.Today))
+             strDocNo, "I" & p & strItem, reqQty, supQty, strDept, If(strDept Is DBNull.Value, DBNull.Value, Date.Today), strGen, If(strGen Is DBNull.Value, DBNull.Value, Date.Today))
     End Sub
 
     Public Sub Seed(ByVal p As String)

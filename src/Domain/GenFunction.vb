@@ -7,9 +7,8 @@ Namespace Cylaza.Sysatro.CAS.Domain
         ''' and ends the request.
         ''' </summary>
         Public Sub CheckSession()
-            Dim context As HttpContext = HttpContext.Current
-            If context.Session("UserCode") Is Nothing OrElse context.Session("UserCode").ToString() = "" Then
-                context.Response.Redirect("~/Login.aspx", True)
+            If Convert.ToString(HttpContext.Current.Session("UserCode")) = "" Then
+                HttpContext.Current.Response.Redirect("~/Login.aspx", True)
             End If
         End Sub
 
