@@ -59,14 +59,13 @@ Public Class BrowserTests
             driver.FindElement(By.Id("btnCancel")).Click()
             WaitUntil(Function() Shown(driver) = "073003,073002,073001")
 
-            ' The picker still works after partial postbacks; pick two days back and search.
+            ' The picker still works after partial postbacks, and a picked date refills the list.
             Dim dtPick As Date = Date.Today.AddDays(-2)
             driver.FindElement(By.Id("txtFDate")).Click()
             If dtPick.Month <> Date.Today.AddDays(-7).Month Then driver.FindElement(By.CssSelector(".ui-datepicker-next")).Click()
             driver.FindElement(By.XPath("//td[@data-handler='selectDay']/a[text()='" & dtPick.Day & "']")).Click()
-            Assert.Equal(Format(dtPick, "dd/MM/yyyy"), driver.FindElement(By.Id("txtFDate")).GetAttribute("value"))
-            driver.FindElement(By.Id("imgsearch")).Click()
             WaitUntil(Function() Shown(driver) = "073001")
+            Assert.Equal(Format(dtPick, "dd/MM/yyyy"), driver.FindElement(By.Id("txtFDate")).GetAttribute("value"))
 
             ' Excel and Word download their files.
             driver.FindElement(By.Id("imgbtn_excel")).Click()
@@ -74,6 +73,13 @@ Public Class BrowserTests
             driver.FindElement(By.Id("btnWord")).Click()
             WaitUntil(Function() File.Exists(Path.Combine(strDownloads, "RequisitioStatus.doc")))
             Assert.Contains("073001", File.ReadAllText(Path.Combine(strDownloads, "RequisitionStatus.xls")))
+
+            ' Print downloads the list on screen, between its title and the date line.
+            driver.FindElement(By.Id("btnPrint")).Click()
+            WaitUntil(Function() File.Exists(Path.Combine(strDownloads, "PendingPrerequestList.doc")))
+            Dim strPrint As String = File.ReadAllText(Path.Combine(strDownloads, "PendingPrerequestList.doc"))
+            Dim iList As Integer = strPrint.IndexOf("Requisition Status</b>")
+            Assert.InRange(strPrint.IndexOf("073001", iList), iList, strPrint.IndexOf("Date and Time :"))
         End Using
     End Sub
 
