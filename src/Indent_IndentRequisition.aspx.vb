@@ -70,7 +70,7 @@ Partial Class Indent_IndentRequisition
                 Span3.Visible = False
             Else
                 For i As Integer = 0 To dt.Rows.Count - 1
-                    StrConv(dt.Rows(i).Item("OUC_DESC").ToString(), VbStrConv.ProperCase)
+                    dt.Rows(i).Item("OUC_DESC") = StrConv(dt.Rows(i).Item("OUC_DESC").ToString(), VbStrConv.ProperCase)
                 Next
                 ddlOutlet.Visible = True
                 Span3.Visible = True
@@ -98,7 +98,7 @@ Partial Class Indent_IndentRequisition
 
             dt = New IndentBLL().GetMultiHospitalList(Ct, sb, "")
             For i As Integer = 0 To dt.Rows.Count - 1
-                StrConv(dt.Rows(i).Item("Mhc_Desc").ToString(), VbStrConv.ProperCase)
+                dt.Rows(i).Item("Mhc_Desc") = StrConv(dt.Rows(i).Item("Mhc_Desc").ToString(), VbStrConv.ProperCase)
             Next
 
             ddlClinic.DataSource = dt
@@ -209,7 +209,7 @@ Partial Class Indent_IndentRequisition
             Response.Write("<span style='color:Maroon'><b>Requisition Status</b><br /></span><br>")
             Response.Charset = ""
             Response.Cache.SetCacheability(HttpCacheability.NoCache)
-            Response.ContentType = "application/vnd.ms-excel"
+            Response.ContentType = "application/msword"
             Me.EnableViewState = False
             Response.Write(stringWriteBuilder.ToString())
             Response.Write("<br><span style='color:Purple;'>Date and Time : " & Format(Date.Now, "MMM d yyyy dddd HH:mm:ss") & "</span>")
@@ -219,6 +219,7 @@ Partial Class Indent_IndentRequisition
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
+        Response.End()
     End Sub
 
     Sub Checkword()
@@ -258,7 +259,7 @@ Partial Class Indent_IndentRequisition
             Response.Write("<span style='color:Maroon'><b>Requisition Status </b> " & If(Me.ddlOutlet.SelectedIndex > 0, " ( Outlet : " & Me.ddlOutlet.SelectedItem.Text & " ) ", "") & " <br /></span><br>")
             Response.Charset = ""
             Response.Cache.SetCacheability(HttpCacheability.NoCache)
-            Response.ContentType = "application/vnd.ms-excel"
+            Response.ContentType = "application/msword"
             Me.EnableViewState = False
             Response.Output.Write(stringWriteBuilder.ToString())
             Response.Write("<tr>")
@@ -272,6 +273,7 @@ Partial Class Indent_IndentRequisition
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
+        Response.End()
     End Sub
     Public Overrides Sub VerifyRenderingInServerForm(ByVal control As Control)
     End Sub
@@ -308,11 +310,11 @@ Partial Class Indent_IndentRequisition
             Response.Write("<td colspan='3' style='text-align: Left;'>" & Format(Date.Now, "MMM d yyyy dddd HH:mm:ss") & "</td>")
             Response.Write("</tr>")
             System.Web.HttpContext.Current.ApplicationInstance.CompleteRequest()
-            Response.End()
         Catch ex As Exception
             Dim objGen As New GenFunction
             objGen.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
+        Response.End()
     End Sub
 
     Protected Sub imgsearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgsearch.Click

@@ -95,6 +95,8 @@ Public Class PageTests
         Assert.Contains(If(strButton = "hidden_button", "posted 072003", "072003"), page.Html)
         Assert.Matches("Printed User :(</td>\s*<td[^>]*>)? ?Tester", page.Html)
         If strButton <> "hidden_button" Then Assert.Contains("( Outlet : Ward Store 72 )", page.Html)
+        ' The file ends with the report: the page's own markup doesn't follow it.
+        Assert.DoesNotContain("__VIEWSTATE", page.Html)
     End Sub
 
     <Fact>
