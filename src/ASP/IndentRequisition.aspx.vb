@@ -591,11 +591,11 @@ Public Class indent_indentrequisition_aspx
         row.SetStaticString(19, vbCrLf & "                            </td>" & vbCrLf & "                        </tr>" & vbCrLf & "                  ")
         ' The row's bound strings are filled in only when the repeater's DataBind reaches this
         ' item. Until then the row renders its static pieces alone.
-        AddHandler row.DataBinding, AddressOf Me.__DataBind__control16
+        AddHandler row.DataBinding, AddressOf Me.__DataBindRequestRow
         Return row
     End Function
 
-    Public Sub __DataBind__control16(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub __DataBindRequestRow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim row As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         ' BindingContainer must be a RepeaterItem, so this row has to stay directly in the item
         ' template. Nesting it inside another templated control would make the cast fail.
