@@ -59,7 +59,6 @@ Partial Class Indent_IndentRequisition
     Public Sub fillComboOutlet(Optional ByVal MhCode As String = "")
         Try
             Dim dt As New DataTable
-            Dim dtHis As New DataTable
             Dim Ct As String
             If (MhCode.Length > 0) Then Ct = MhCode
 
@@ -92,7 +91,6 @@ Partial Class Indent_IndentRequisition
     Public Sub fillcombo()
         Try
             Dim dt As New DataTable
-            Dim dtHis As New DataTable
             Dim Ct As String = ""
             Dim sb As String = ""
 
@@ -117,8 +115,7 @@ Partial Class Indent_IndentRequisition
     Protected Sub btnFill_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFill.Click
         Try
             If txtFDate.Value = "" Then
-                Dim obj As New GenFunction
-                obj.RunScript(Me, "ShowError('Warning','From Date Cannot be null');", True)
+                objGenFun.RunScript(Me, "ShowError('Warning','From Date Cannot be null');", True)
                 txtFDate.Focus()
                 Exit Sub
             ElseIf (txtTDate.Value = "") Then
@@ -195,7 +192,6 @@ Partial Class Indent_IndentRequisition
         Dim stringWriter As New StringWriter(stringWriteBuilder)
         Dim htmlWrite As New HtmlTextWriter(stringWriter)
         Try
-            Dim str As String = Me.hdn_value.Value
             Dim ltr As New Literal
             ltr.Text = Me.hdn_value.Value
             ltr.RenderControl(htmlWrite)
@@ -229,8 +225,6 @@ Partial Class Indent_IndentRequisition
             Response.AppendHeader("content-disposition", "attachment;filename=PendingPrerequestList.doc")
             Response.ContentEncoding = Encoding.UTF7
             Response.ContentType = "application/vnd-word"
-            Dim stwr As New StringWriter()
-            Dim hthmtwrword As New HtmlTextWriter(stwr)
             Me.EnableViewState = True
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -245,9 +239,6 @@ Partial Class Indent_IndentRequisition
         Dim stringWriter As New StringWriter(stringWriteBuilder)
         Dim htmlWrite As New HtmlTextWriter(stringWriter)
         Try
-            Dim str As String = Me.hdn_value.Value
-            Dim ltr As New Literal
-            ltr.Text = Me.hdn_value.Value
             Me.RptrStoreRequestTable.RenderControl(htmlWrite)
             Response.AppendHeader("content-disposition", "attachment;filename=RequisitioStatus.doc")
             dt = obj.GetHospitalDetails()
@@ -285,9 +276,6 @@ Partial Class Indent_IndentRequisition
         Dim stringWriter As New StringWriter(stringWriteBuilder)
         Dim htmlWrite As New HtmlTextWriter(stringWriter)
         Try
-            Dim str As String = Me.hdn_value.Value
-            Dim ltr As New Literal
-            ltr.Text = Me.hdn_value.Value
             Me.RptrStoreRequestTable.RenderControl(htmlWrite)
 
             Response.AppendHeader("content-disposition", "attachment;filename=RequisitionStatus.xls")
@@ -311,8 +299,7 @@ Partial Class Indent_IndentRequisition
             Response.Write("</tr>")
             System.Web.HttpContext.Current.ApplicationInstance.CompleteRequest()
         Catch ex As Exception
-            Dim objGen As New GenFunction
-            objGen.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            objGenFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
         Response.End()
     End Sub
