@@ -311,7 +311,7 @@ Partial Class Indent_IndentRequisition
     Protected Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Try
             txtdocno.Value = ""
-            ddlOutlet.SelectedIndex = "0"
+            ddlOutlet.SelectedIndex = 0
             txt_ItemCode.Value = ""
             txt_ItemDesc.Value = ""
             txtFDate.Value = ""
